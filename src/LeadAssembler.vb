@@ -3,7 +3,7 @@ Imports System.ServiceProcess
 Imports System.Data
 Imports System.Data.SqlClient
 Imports System.Configuration
-Imports Library
+Imports LeadAssembler.Library
 Imports System.Timers
 Imports System.Xml
 
