@@ -9,8 +9,9 @@ Module Program
     Function OpenMariaDb(ByVal database As String) As MySqlConnection
         Dim connection As New MySqlConnection("Server=/run/mysqld/mysqld.sock;Protocol=Unix;User ID=leadassembler;Password=leadassembler;Database=" & database)
         connection.Open()
-        ' MariaDB reads the [bracketed] names of SQL Server's dialect in this mode.
-        Using command As New MySqlCommand("SET sql_mode = 'MSSQL'", connection)
+        ' MSSQL reads SQL Server's [bracketed] names; strict mode refuses a value too long for its
+        ' column or parameter, as SQL Server does, rather than cutting it.
+        Using command As New MySqlCommand("SET sql_mode = 'MSSQL,STRICT_TRANS_TABLES'", connection)
             command.ExecuteNonQuery()
         End Using
         Return connection
