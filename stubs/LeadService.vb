@@ -3,7 +3,6 @@
 ' LeadAssembler calls. It builds each lead from that lead's record in the leads database
 ' (stp_ldas_GetTradeRecord): format 4 as a text lead, every other format as ADF XML. NPL leaves the
 ' price out. Any other request gets a SOAP fault.
-Imports System.IO
 Imports System.Net
 Imports System.Text
 Imports System.Xml.Linq

@@ -48,8 +48,8 @@ Public Class HelperTests
     <Fact>
     Public Sub EventLogEntryLandsInTheNamedLog()
         Dim folder As String = EventLogFolder
-        Assert.True(New Library.EventLog().WriteEventLog("LeadAssemblerHelpers", "Written by the helper test", EventLogEntryType.Warning))
-        Assert.Contains("Written by the helper test", LogText("LeadAssemblerHelpers", folder))
+        Assert.True(New Library.EventLog().WriteEventLog("HelperTests", "Written by the helper test", EventLogEntryType.Warning))
+        Assert.Contains("Written by the helper test", LogText("HelperTests", folder))
     End Sub
 
     <Fact>

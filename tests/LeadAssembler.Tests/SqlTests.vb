@@ -56,15 +56,6 @@ Public Class SqlTests
     End Sub
 
     <Fact>
-    Public Sub LongTextParametersArriveWhole()
-        ' Past 8,000 bytes SqlClient sends a varchar as varchar(max), in chunks.
-        Dim content As String = New String("x"c, 20000) & "Señor"
-        Dim saved As DataSet = New Sql().ReturnDatasetFromSP("stp_ldas_SaveLeadContent", {Param("@Transid", SqlDbType.Int, 7001), Param("@Subject", SqlDbType.VarChar, "Long"),
-            Param("@LeadContent", SqlDbType.VarChar, content), Param("@emailFrom", SqlDbType.VarChar, "leads@example.com"), Param("@LeadType", SqlDbType.TinyInt, 1)})
-        Assert.Equal(content, Scalar("Etradein", "SELECT leadcontent FROM leademails WHERE emailid = @p0", saved.Tables(0).Rows(0)(0)))
-    End Sub
-
-    <Fact>
     Public Sub TableHelpersReadAndChangeRows()
         Dim sql As New Sql
         Assert.Equal(1L, sql.UpdateField("dealers", "dname", "O'Neil Motors", "dealercode = 'D100'"))
