@@ -62,7 +62,7 @@ Public Class LeadService
                 End Using
             End Using
         End Using
-        Dim price As String = Format(lead("price")) & " - " & Format(lead("higherprice"))
+        Dim price As String = Dollars(lead("price")) & " - " & Dollars(lead("higherprice"))
         If formatId = 4 Then
             Dim text As New StringBuilder
             text.Append("Transaction ID: ").Append(leadId).Append(vbCrLf).Append(vbCrLf)
@@ -104,7 +104,7 @@ Public Class LeadService
         Return "<?xml version=""1.0""?>" & vbCrLf & "<?adf version=""1.0""?>" & vbCrLf & adf.ToString()
     End Function
 
-    Private Shared Function Format(ByVal amount As Object) As String
+    Private Shared Function Dollars(ByVal amount As Object) As String
         Return Convert.ToDecimal(amount).ToString("$#,##0", Globalization.CultureInfo.InvariantCulture)
     End Function
 End Class

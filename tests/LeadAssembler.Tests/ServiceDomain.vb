@@ -34,8 +34,4 @@ Public Class ServiceDomain
     Private Sub Capture(ByVal started As ServiceBase())
         services = started
     End Sub
-
-    Public Overrides Function InitializeLifetimeService() As Object
-        Return Nothing
-    End Function
 End Class
