@@ -148,7 +148,7 @@ Public Class SqlServer
         reply.EnvChange(7, Collation, False)
         reply.EnvChange(4, Encoding.Unicode.GetBytes(packetSize.ToString()), True)
         Dim program As Byte() = Encoding.Unicode.GetBytes("Microsoft SQL Server")
-        reply.Token(&HAD)
+        reply.Byte(&HAD)  ' LOGINACK
         reply.Short(CShort(1 + 4 + 1 + program.Length + 4))
         reply.Byte(1)
         reply.Bytes(New Byte() {&H74, 0, 0, &H4})  ' TDS 7.4, big-endian
@@ -243,7 +243,7 @@ Public Class SqlServer
                     Loop While reader.NextResult()
                     Dim affected As Integer = reader.RecordsAffected
                     If isRpc Then
-                        reply.Token(&H79)
+                        reply.Byte(&H79)  ' RETURNSTATUS
                         reply.Int(0)
                     End If
                     reply.Done(finalToken, If(affected >= 0, DoneCount, 0S), 0, Math.Max(affected, 0))
@@ -377,10 +377,6 @@ Public Class SqlServer
             writer.Flush()
             Return buffer.ToArray()
         End Function
-
-        Public Sub Token(ByVal value As Byte)
-            writer.Write(value)
-        End Sub
 
         Public Sub [Byte](ByVal value As Byte)
             writer.Write(value)

@@ -26,7 +26,6 @@ Module Fixtures
         Return folder
     End Function
 
-
     ''' <summary>The text of every entry in one log of an event log folder.</summary>
     Function LogText(ByVal log As String, Optional ByVal folder As String = Nothing) As String
         Dim logFolder As String = Path.Combine(If(folder, EventLogFolder), log)
@@ -66,8 +65,12 @@ Module Fixtures
         Exec("ccare", "DELETE FROM apptleads")
     End Sub
 
-    Sub AddDealer(ByVal dealercode As String, ByVal repository As Boolean, Optional ByVal kickout As Boolean = False)
-        Exec("Etradein", "INSERT INTO dealers (dealercode, dname, RepositoryDealer, kickout) VALUES (@p0, @p1, @p2, @p3)", dealercode, "Dealer " & dealercode, repository, kickout)
+    Sub AddDealer(ByVal dealercode As String, ByVal repository As Boolean)
+        Exec("Etradein", "INSERT INTO dealers (dealercode, dname, RepositoryDealer) VALUES (@p0, @p1, @p2)", dealercode, "Dealer " & dealercode, repository)
+    End Sub
+
+    Sub AddDelivery(ByVal dealercode As String, ByVal formatId As Integer, ByVal address As String)
+        Exec("Etradein", "INSERT INTO delivery (dealercode, formatID, fromAddr, emailSubject, deliveryAddress) VALUES (@p0, @p1, @p2, @p3, @p4)", dealercode, formatId, "leads@example.com", "New lead", address)
     End Sub
 
     ''' <summary>A lead of the dealer, created minutesAgo minutes ago, with a trade-in and a customer.</summary>

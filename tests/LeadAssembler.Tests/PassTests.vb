@@ -10,18 +10,14 @@ Public Class PassTests
         ClearDatabases()
     End Sub
 
-    Private Shared Sub AddDelivery(ByVal dealercode As String, ByVal formatId As Integer, ByVal address As String)
-        Exec("Etradein", "INSERT INTO delivery (dealercode, formatID, fromAddr, emailSubject, deliveryAddress) VALUES (@p0, @p1, 'leads@example.com', 'New lead', @p2)", dealercode, formatId, address)
-    End Sub
-
     <Fact>
     Public Sub CheckEmailLeadPastTheWaitIsMarkedForTheRepository()
         AddDealer("D1", False)
         AddLead(7101, "D1", 1, minutesAgo:=45)
         AddLead(7102, "D1", 1, minutesAgo:=5)
         service.sub_ProcessLeads()
-        Assert.Equal(4, Scalar("Etradein", "SELECT checkemail FROM trades WHERE transid = 7101"))
-        Assert.Equal(1, Scalar("Etradein", "SELECT checkemail FROM trades WHERE transid = 7102"))
+        Assert.Equal(4, Scalar("Etradein", "SELECT checkemail FROM trades WHERE transid = @p0", 7101))
+        Assert.Equal(1, Scalar("Etradein", "SELECT checkemail FROM trades WHERE transid = @p0", 7102))
     End Sub
 
     <Fact>
@@ -30,7 +26,7 @@ Public Class PassTests
         AddLead(7201, "D1", 2)
         AddLead(7202, "D1", 9)
         service.sub_ProcessLeads()
-        Assert.Equal(2, Scalar("Etradein", "SELECT COUNT(*) FROM trades WHERE leadsent = 1"))
+        Assert.Equal(2, Scalar("Etradein", "SELECT COUNT(*) FROM trades WHERE leadsent = @p0", True))
         Assert.Contains("Transactions marked as 'LeadSent' for next process: 7201" & vbCr & "7202" & vbCr, LogText("LeadAssembler"))
     End Sub
 
@@ -43,14 +39,14 @@ Public Class PassTests
         AddDelivery("D2", 5, "crm@example.com")
         service.sub_ProcessLeads()
 
-        Dim textLead As String = CStr(Scalar("Etradein", "SELECT leadcontent FROM leademails WHERE transid = 7301 AND leadtype = 1"))
+        Dim textLead As String = CStr(Scalar("Etradein", "SELECT leadcontent FROM leademails WHERE transid = @p0 AND leadtype = @p1", 7301, 1))
         Assert.Contains("** Taldevel Information **", textLead)
         Assert.Contains(spanishComment, textLead)
-        Dim adfLead As String = CStr(Scalar("Etradein", "SELECT leadcontent FROM leademails WHERE transid = 7301 AND leadtype = 2"))
+        Dim adfLead As String = CStr(Scalar("Etradein", "SELECT leadcontent FROM leademails WHERE transid = @p0 AND leadtype = @p1", 7301, 2))
         Assert.Contains("<comments>Call me" & vbCrLf & vbCrLf & spanishComment & vbCrLf & "</comments>", adfLead)
-        Assert.Equal(2, Scalar("Etradein", "SELECT COUNT(*) FROM leadrecipients r JOIN leademails e ON e.emailid = r.emailid WHERE e.leadtype = 1"))
-        Assert.Equal("crm@example.com", Scalar("Etradein", "SELECT r.emailto FROM leadrecipients r JOIN leademails e ON e.emailid = r.emailid WHERE e.leadtype = 2"))
-        Assert.Equal(True, Scalar("Etradein", "SELECT leadsaved FROM trades WHERE transid = 7301"))
+        Assert.Equal(2, Scalar("Etradein", "SELECT COUNT(*) FROM leadrecipients r JOIN leademails e ON e.emailid = r.emailid WHERE e.leadtype = @p0", 1))
+        Assert.Equal("crm@example.com", Scalar("Etradein", "SELECT r.emailto FROM leadrecipients r JOIN leademails e ON e.emailid = r.emailid WHERE e.leadtype = @p0", 2))
+        Assert.Equal(True, Scalar("Etradein", "SELECT leadsaved FROM trades WHERE transid = @p0", 7301))
         Assert.Contains("Transactions assembled and saved: 7301" & vbCr, LogText("LeadAssembler"))
     End Sub
 
@@ -62,7 +58,7 @@ Public Class PassTests
         AddDelivery("D2", 5, "crm@example.com")
         service.sub_ProcessLeads()
         Assert.Equal(0, Scalar("Etradein", "SELECT COUNT(*) FROM leadrecipients"))
-        Assert.Equal(False, Scalar("Etradein", "SELECT leadsaved FROM trades WHERE transid = 7401"))
+        Assert.Equal(False, Scalar("Etradein", "SELECT leadsaved FROM trades WHERE transid = @p0", 7401))
         Dim log As String = LogText("LeadAssembler")
         Assert.Contains("Error inserting in Gammadyne tables transid:7401", log)
         Assert.DoesNotContain("saved: 7401", log)
@@ -74,13 +70,13 @@ Public Class PassTests
         AddLead(7501, "D1", 2)
         AddLead(7502, "D1", 2)
         AddLead(7503, "D1", 2)
-        Exec("Etradein", "UPDATE trades SET invalidstatus = 1 WHERE transid = 7502")
-        Exec("Etradein", "INSERT INTO appointments (transid, selecteddate) VALUES (7501, @p0), (7502, @p0)", New DateTime(2027, 1, 5, 10, 30, 0))
+        Exec("Etradein", "UPDATE trades SET invalidstatus = @p0 WHERE transid = @p1", 1, 7502)
+        Exec("Etradein", "INSERT INTO appointments (transid, selecteddate) VALUES (@p0, @p2), (@p1, @p2)", 7501, 7502, New DateTime(2027, 1, 5, 10, 30, 0))
         service.sub_ProcessLeads()
-        Assert.Equal(New DateTime(2027, 1, 5, 10, 30, 0), Scalar("ccare", "SELECT apptdate FROM apptleads WHERE transid = 7501 AND dealercode = 'D1'"))
-        Assert.Equal(True, Scalar("Etradein", "SELECT leadsent FROM trades WHERE transid = 7501"))
+        Assert.Equal(New DateTime(2027, 1, 5, 10, 30, 0), Scalar("ccare", "SELECT apptdate FROM apptleads WHERE transid = @p0 AND dealercode = @p1", 7501, "D1"))
+        Assert.Equal(True, Scalar("Etradein", "SELECT leadsent FROM trades WHERE transid = @p0", 7501))
         Assert.Equal(1, Scalar("ccare", "SELECT COUNT(*) FROM apptleads"))
-        Assert.Equal(False, Scalar("Etradein", "SELECT leadsent FROM trades WHERE transid = 7503"))
+        Assert.Equal(False, Scalar("Etradein", "SELECT leadsent FROM trades WHERE transid = @p0", 7503))
     End Sub
 
     <Fact>
@@ -99,11 +95,11 @@ Public Class PassTests
     Public Sub TextLeadIsBuiltFromTheLeadDatabase()
         AddDealer("1113100", False)
         AddLead(7701, "1113100", 2)
-        Exec("Etradein", "INSERT INTO zipcodes (zip, city, state) VALUES ('02134', 'Boston', 'MA')")
-        Exec("Etradein", "INSERT INTO tradeequipment (transid, type, name) VALUES (7701, 'TRAN', 'Automatic'), (7701, 'EQUIP', 'Sunroof'), (7701, 'EQUIP', 'Leather')")
-        Exec("Etradein", "INSERT INTO conditionreport (transid, area, part, description) VALUES (7701, 'Body', 'Door', 'Dent')")
-        Exec("Etradein", "INSERT INTO appointments (transid, selecteddate) VALUES (7701, @p0)", New DateTime(2027, 1, 5, 10, 30, 0))
-        Exec("Etradein", "UPDATE trades SET salespersoncode = 'SP7' WHERE transid = 7701")
+        Exec("Etradein", "INSERT INTO zipcodes (zip, city, state) VALUES (@p0, @p1, @p2)", "02134", "Boston", "MA")
+        Exec("Etradein", "INSERT INTO tradeequipment (transid, type, name) VALUES (@p0, @p1, @p2), (@p0, @p3, @p4), (@p0, @p3, @p5)", 7701, "TRAN", "Automatic", "EQUIP", "Sunroof", "Leather")
+        Exec("Etradein", "INSERT INTO conditionreport (transid, area, part, description) VALUES (@p0, @p1, @p2, @p3)", 7701, "Body", "Door", "Dent")
+        Exec("Etradein", "INSERT INTO appointments (transid, selecteddate) VALUES (@p0, @p1)", 7701, New DateTime(2027, 1, 5, 10, 30, 0))
+        Exec("Etradein", "UPDATE trades SET salespersoncode = @p0 WHERE transid = @p1", "SP7", 7701)
 
         Dim lead As String = service.fnc_GenerateTextLead("1113100", "7701")
         Assert.StartsWith("Attention: INTERNET SALES MANAGER", lead)

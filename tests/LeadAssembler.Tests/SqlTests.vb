@@ -9,7 +9,7 @@ Public Class SqlTests
         ClearDatabases()
         AddDealer("D100", True)
         AddLead(7001, "D100", 2)
-        Exec("Etradein", "INSERT INTO delivery (dealercode, formatID, fromAddr, emailSubject, deliveryAddress) VALUES ('D100', 4, 'leads@example.com', 'New lead', 'sales@example.com')")
+        AddDelivery("D100", 4, "sales@example.com")
     End Sub
 
     Private Shared Function Param(ByVal name As String, ByVal type As SqlDbType, ByVal value As Object) As Sql.StoredProcedureParameters
@@ -29,12 +29,12 @@ Public Class SqlTests
         Assert.Equal(1L, sql.ExecuteSql("UPDATE trades SET hyperion = 'H2' WHERE transid = 7001"))
         Assert.Equal(1L, sql.ExecuteSql("stp_ldas_UpdateLeadFlags", {Param("@transid", SqlDbType.Int, 7001), Param("@flag", SqlDbType.Int, 1)}))
         Assert.Equal(0, sql.ExecuteSqlWithReturn("stp_ldas_UpdateLeadSavedFlag", {Param("@transid", SqlDbType.Int, 7001)}))
-        Assert.Equal(True, Scalar("Etradein", "SELECT leadsaved FROM trades WHERE transid = 7001"))
+        Assert.Equal(True, Scalar("Etradein", "SELECT leadsaved FROM trades WHERE transid = @p0", 7001))
 
         Dim appointment As Sql.StoredProcedureParameters() = {Param("@transid", SqlDbType.Int, 7001), Param("@dealercode", SqlDbType.VarChar, "D100"),
             Param("@createddate", SqlDbType.DateTime, New DateTime(2026, 12, 1, 9, 30, 15)), Param("@ApptDate", SqlDbType.SmallDateTime, New DateTime(2026, 12, 3, 14, 45, 0))}
         Assert.Equal(1L, sql.ExecuteSqlWithConnection("stp_CARE_addApptLead", New SqlConnection(ConfigurationManager.AppSettings("ccare")), appointment, CommandType.StoredProcedure))
-        Assert.Equal(New DateTime(2026, 12, 3, 14, 45, 0), Scalar("ccare", "SELECT apptdate FROM apptleads WHERE transid = 7001 AND createddate = @p0", New DateTime(2026, 12, 1, 9, 30, 15)))
+        Assert.Equal(New DateTime(2026, 12, 3, 14, 45, 0), Scalar("ccare", "SELECT apptdate FROM apptleads WHERE transid = @p0 AND createddate = @p1", 7001, New DateTime(2026, 12, 1, 9, 30, 15)))
         Assert.False(sql.IsError, sql.ErrorMessage)
     End Sub
 
