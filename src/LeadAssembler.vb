@@ -19,6 +19,8 @@ Public Class LeadAssembler
 	Public intRes As Integer = 0
 
 	Dim obj_Sql As New Sql
+	' Set while the service is stopped or paused, so a pass that is running then leaves the timer off.
+	Dim blnHalted As Boolean = False
 
 	Public Sub New()
 		MyBase.New()
@@ -104,11 +106,13 @@ Public Class LeadAssembler
 	Protected Overrides Sub OnStop()
 		' Stopping only halts the timer. A pass already running finishes on its own thread.
 		EvLog.WriteEntry(Me.ServiceName & " Service Stopped")
+		blnHalted = True
 		TmrTimer.Stop()
 
 	End Sub
 	Protected Overrides Sub OnContinue()
 		SetServiceParams()
+		blnHalted = False
 		TmrTimer.Start()
 		EvLog.WriteEntry(Me.ServiceName & " Service Resumes")
 	End Sub
@@ -116,17 +120,19 @@ Public Class LeadAssembler
 	''' Pause stops the timer. Continue re-reads settings before restarting it.
 	''' </summary>
 	Protected Overrides Sub OnPause()
+		blnHalted = True
 		TmrTimer.Stop()
 		EvLog.WriteEntry(Me.ServiceName & " Service Pauses")
 	End Sub
 	Private Sub TmrTimer_Elapsed(ByVal sender As Object, ByVal e As ElapsedEventArgs) Handles TmrTimer.Elapsed
 		' Disabling the timer while a pass runs keeps Elapsed events from overlapping.
-		' sub_ProcessLeads catches its own errors, so the timer is re-enabled after every pass.
+		' sub_ProcessLeads catches its own errors, so the timer is re-enabled after every pass
+		' unless the service was stopped or paused meanwhile.
 		TmrTimer.Enabled = False
 		' Re-read on every tick, so a changed TimeFrequency applies from the next interval.
 		SetServiceParams()
 		sub_ProcessLeads()
-		TmrTimer.Enabled = True
+		If Not blnHalted Then TmrTimer.Enabled = True
 	End Sub
 
 	Public Sub sub_ProcessLeads()
@@ -206,15 +212,14 @@ Public Class LeadAssembler
 							strFromAddr = CType(oRowFormat("fromAddr"), String)
 							strSubject = CType(oRowFormat("emailSubject"), String)
 							blnKickOut = CType(oRowFormat("kickout"), Boolean)
-							' Format IDs not listed keep the shortResult left by the previous
-							' format row or lead, because it is declared once per pass and starts
-							' at 0.
+							' Format IDs not listed get lead type 0.
 							Select Case intFormatID
 								Case 4
 									shortResult = 1
 								Case 2, 5, 8, 12
 									shortResult = 2
 								Case Else
+									shortResult = 0
 							End Select
 							'generate the content for tblLeadEmails
 							strLeadContent = oLeadManager.GetADFLead(CType(strTransid, Long), blnKickOut, intFormatID, 1)

@@ -120,7 +120,7 @@ Public Class Library
     ''' </summary>
     ''' <param name="pSqlConnection">A SQL connection object.</param>
     ''' <returns>True if the SQL connection was opened successfully, false if Not.</returns>
-    ''' <remarks>The connection string is read from the "Etradein" application setting.</remarks>
+    ''' <remarks>The connection string is ServerConnection, or when that is empty the "Etradein" application setting.</remarks>
     Public Function OpenConnection(ByRef pSqlConnection As SqlConnection) As Boolean
       ' Reset class parameters.
       ClearError()
@@ -130,7 +130,7 @@ Public Class Library
         ' Open a connection to mainframe
         If pSqlConnection.State = ConnectionState.Closed Then
           ' Open connection to SQL server
-          If pSqlConnection.ConnectionString.Length = 0 Then pSqlConnection.ConnectionString = ConfigurationManager.AppSettings("Etradein")
+          If pSqlConnection.ConnectionString.Length = 0 Then pSqlConnection.ConnectionString = If(String.IsNullOrEmpty(sServerConnection), ConfigurationManager.AppSettings("Etradein"), sServerConnection)
           pSqlConnection.Open()
         End If
         Return True
@@ -346,8 +346,8 @@ Public Class Library
           End If
           oSqlCommand.CommandTimeout = pTimeout
           ' Add parameters.
+          Dim oParameter As SqlClient.SqlParameter
           If Not pParameters Is Nothing Then
-            Dim oParameter As SqlClient.SqlParameter
             Dim iIndex As Integer
 
             For iIndex = LBound(pParameters) To UBound(pParameters)
@@ -359,14 +359,14 @@ Public Class Library
               oParameter.ParameterName = pParameters(iIndex).spName
               oSqlCommand.Parameters.Add(oParameter)
             Next
-            ' Parameter for return value
-            oParameter = New SqlClient.SqlParameter
-            oParameter.SqlDbType = SqlDbType.Int
-            oParameter.Direction = ParameterDirection.ReturnValue
-            oParameter.ParameterName = "rC"
-            oSqlCommand.Parameters.Add(oParameter)
-            oParameter = Nothing
           End If
+          ' Parameter for return value
+          oParameter = New SqlClient.SqlParameter
+          oParameter.SqlDbType = SqlDbType.Int
+          oParameter.Direction = ParameterDirection.ReturnValue
+          oParameter.ParameterName = "rC"
+          oSqlCommand.Parameters.Add(oParameter)
+          oParameter = Nothing
 
           ' The return value is only available once the reader is closed.
           oSqlCommand.ExecuteReader().Close()
@@ -450,7 +450,7 @@ Public Class Library
           sRowString = ""
           ' Populate the array from the dataset's row.
           For i = 0 To pDataset.Tables(0).Columns.Count - 1
-            sRowString &= Trim(oRow(i)) & pSeparator
+            sRowString &= Trim(oRow(i).ToString) & pSeparator
           Next
           'Add sRowString to array.
           sRowString = Mid(sRowString, 1, sRowString.Length - 1)
@@ -486,13 +486,14 @@ Public Class Library
       ' Reset class parameters.
       ClearError()
       Dim oDataset As New DataSet
+      Dim oOledbConnection As OleDbConnection
       Try
         Dim oOledbDataAdapter As OleDbDataAdapter
-        Dim oOledbConnection As OleDbConnection
         Dim sConnectionString As String
         Dim sSQL As String = ""
         Dim sSortOrder As String = ""
-        Dim sOrderBy As String = ""
+        ' A column outside the field list is sorted on by its own name.
+        Dim sOrderBy As String = pOrderBy
 
         ' Set some defaults.
         If pSortOrder = __SortOrder.Ascending Then
@@ -527,6 +528,7 @@ Public Class Library
         oOledbDataAdapter = New OleDbDataAdapter(sSQL, oOledbConnection)
         oDataset = New DataSet("CSVFiles")
         oOledbDataAdapter.Fill(oDataset, pFilename)
+        oOledbConnection.Close()
         oOledbConnection = Nothing
         oOledbDataAdapter = Nothing
         Return oDataset
@@ -539,6 +541,7 @@ Public Class Library
         SetError(oException.Message)
         Return Nothing
       Finally
+        If Not oOledbConnection Is Nothing Then oOledbConnection.Dispose()
         Try
           oDataset.Dispose()
         Catch oSqlException As SqlException
@@ -732,6 +735,7 @@ Public Class Library
         SetError(oException.Message)
         Return False
       Finally
+        oTcpClient.Close()
         oTcpClient = Nothing
         oIpAddress = Nothing
         ipHostInfo = Nothing
@@ -1135,6 +1139,9 @@ Public Class Library
       ' Create new connection to mainframe.
       Dim oSqlCommand As New SqlCommand
       Dim iResult As Long
+      ' A connection that comes in closed is closed again afterwards. It stays the caller's to reuse
+      ' and is never disposed here.
+      Dim bOpened As Boolean = (Conn.State = ConnectionState.Closed)
       ' Open a connection to mainframe.
       Dim bResult As Boolean = OpenConnection(Conn)
       ' No error.
@@ -1178,33 +1185,13 @@ Public Class Library
           Return -1
         Finally
           ' Close connection
-          Conn.Close()
-          Try
-            Conn.Dispose()
-          Catch oSqlException As SqlException
-          Catch oException As Exception
-          End Try
-          Try
-            oSqlCommand.Connection.Dispose()
-          Catch oSqlException As SqlException
-          Catch oException As Exception
-          End Try
+          If bOpened Then Conn.Close()
           Conn = Nothing
           oSqlCommand = Nothing
         End Try ' Class closure
       End If
       ' Close connection
       Conn.Close()
-      Try
-        Conn.Dispose()
-      Catch oSqlException As SqlException
-      Catch oException As Exception
-      End Try
-      Try
-        oSqlCommand.Connection.Dispose()
-      Catch oSqlException As SqlException
-      Catch oException As Exception
-      End Try
       Conn = Nothing
       oSqlCommand = Nothing
       ' Return unsuccessful result.
@@ -1230,13 +1217,13 @@ Public Class Library
       Try
         ' Instantiate new variables.
         If System.Diagnostics.EventLog.SourceExists(pEventLog) = False Then System.Diagnostics.EventLog.CreateEventSource(pEventLog, pEventLog)
-        Dim iSystemLog As System.Diagnostics.EventLog
-        iSystemLog = New System.Diagnostics.EventLog
-        ' Set source.
-        iSystemLog.Source = pEventLog
-        iSystemLog.Log = pEventLog
-        ' Write entry.
-        iSystemLog.WriteEntry(pMessage, pType)
+        Using iSystemLog As New System.Diagnostics.EventLog
+          ' Set source.
+          iSystemLog.Source = pEventLog
+          iSystemLog.Log = pEventLog
+          ' Write entry.
+          iSystemLog.WriteEntry(pMessage, pType)
+        End Using
         ' Return successful result.
         Return True
       Catch oException As Exception
@@ -1902,6 +1889,8 @@ Public Class Library
       oParentNode = pXMLDocument.GetElementsByTagName(pParentName).Item(0)
       oNode = pXMLDocument.GetElementsByTagName(pNodeName).Item(pPlace)
       Try
+        ' With no parent name, the node is removed from its own parent.
+        If pParentName.Length = 0 Then oParentNode = oNode.ParentNode
         ' Remove parent node an all its children.
         oParentNode.RemoveChild(oNode)
         ' Return successful result.

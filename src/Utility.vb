@@ -89,8 +89,8 @@ Module Utility
                 ' space.
                 str_StrOut = str_StrOut & Trim(rowsCR("Part").ToString) & ":" & "<b>" & Trim(rowsCR("Description").ToString) & "</b>," & GetSpaces(1)
             Next
-            ' With no rows the result is only this closing markup.
-            str_StrOut = str_StrOut & "</font></TD></TR>"
+            ' With no rows the result stays empty.
+            If str_StrOut <> "" Then str_StrOut = str_StrOut & "</font></TD></TR>"
             ProcessCondRep = str_StrOut
         Catch ex As Exception
             ' pcErrMsg is written only on failure, and the result stays empty. On success the
@@ -117,7 +117,7 @@ Module Utility
             Next
 
             If Len(pcReturn) > 0 Then
-                pcReturn = Left(pcReturn, Len(pcReturn) - 1)
+                pcReturn = Left(pcReturn, Len(pcReturn) - Len("," & GetSpaces(1)))
             End If
 
             ' The variance note is added only when both year and group are given and the options

@@ -48,9 +48,9 @@ Public Class WebClientRequest
                 ' character count. ContentLength must be set before the request stream is opened.
                 Dim bytes() As Byte = System.Text.Encoding.UTF8.GetBytes(sbPostDataEncoded.ToString)
                 objWebReq.ContentLength = bytes.Length
-                Dim os As IO.Stream = objWebReq.GetRequestStream()
-                os.Write(bytes, 0, bytes.Length)
-                os.Close()
+                Using os As IO.Stream = objWebReq.GetRequestStream()
+                    os.Write(bytes, 0, bytes.Length)
+                End Using
             Else
                 objWebReq.ContentLength = 0
             End If

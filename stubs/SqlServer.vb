@@ -1,9 +1,9 @@
 ' Stand-in for SQL Server, which can't be had here: a TDS 7.4 endpoint (Microsoft's MS-TDS
 ' specification) on 127.0.0.1:1433 that speaks as much of the protocol as System.Data.SqlClient needs
 ' for LeadAssembler's calls, and hands the SQL itself to MariaDB in the database named at login.
-' A batch that starts with a stored procedure's name ("stp_x 1, 'a'") runs as CALL stp_x(1, 'a'), an
-' RPC runs CALL name(...) with its values bound in the order sent, sp_executesql runs its statement
-' with its @names bound, and other text runs as given under MariaDB's sql_mode MSSQL.
+' A batch or sp_executesql statement that starts with a stored procedure's name ("stp_x 1, 'a'") runs
+' as CALL stp_x(1, 'a'), an RPC runs CALL name(...) with its values bound in the order sent,
+' sp_executesql binds its @names, and other text runs as given under MariaDB's sql_mode MSSQL.
 Imports System.IO
 Imports System.Net
 Imports System.Net.Sockets
@@ -201,7 +201,7 @@ Public Class SqlServer
         Dim sql As String
         If procId = 10 Then
             ' sp_executesql: the statement, the declaration of its parameters, then the parameters.
-            sql = CStr(values(0))
+            sql = Translate(CStr(values(0)))
             For i As Integer = 2 To values.Count - 1
                 parameters.Add(New MySqlParameter(names(i), values(i)))
             Next

@@ -24,9 +24,10 @@ Public Class HelperTests
 
         Assert.True(xml.RemoveNode("vehicle", doc))
         Assert.True(xml.RemoveChildNode("phone", doc, "customer"))
+        Assert.True(xml.RemoveChildNode("title", doc))
         Dim file As String = Path.Combine(NewFolder(), "lead.xml")
         Assert.True(xml.AddNode("email", "ana@example.com", doc, "customer", "type", "home", file))
-        Assert.Equal("<lead id=""1""><customer><title>Ms</title><name>Ana</name><email type=""home"">ana@example.com</email></customer><source kind=""form"">web</source></lead>", xml.LoadXmlFromFile(file).OuterXml)
+        Assert.Equal("<lead id=""1""><customer><name>Ana</name><email type=""home"">ana@example.com</email></customer><source kind=""form"">web</source></lead>", xml.LoadXmlFromFile(file).OuterXml)
         Assert.False(xml.IsError)
     End Sub
 
@@ -60,11 +61,12 @@ Public Class HelperTests
         table.Columns.Add("name")
         table.Rows.Add("D1", " Dealer One ")
         table.Rows.Add("D2", "Dealer Two")
+        table.Rows.Add("D3", DBNull.Value)
         Dim sql As New Sql
         Dim rows() As String = Nothing
         ' Only the first character of the separator counts.
         Assert.True(sql.FillArrayWithDataset(data, rows, "|;"))
-        Assert.Equal({"D1|Dealer One", "D2|Dealer Two"}, rows)
+        Assert.Equal({"D1|Dealer One", "D2|Dealer Two", "D3|"}, rows)
         Assert.Equal("code|name", sql.GetColumns(data, "|"))
 
         Assert.False(sql.FillArrayWithDataset(data, rows, " "))

@@ -37,8 +37,11 @@ Public Class PassTests
         AddDelivery("D2", 4, "sales@example.com")
         AddDelivery("D2", 4, "manager@example.com")
         AddDelivery("D2", 5, "crm@example.com")
+        AddDelivery("D2", 7, "fax@example.com")
         service.sub_ProcessLeads()
 
+        ' Format 7 is neither text (1) nor ADF (2), whatever format came before it.
+        Assert.Equal(1, Scalar("Etradein", "SELECT COUNT(*) FROM leademails WHERE transid = @p0 AND leadtype = @p1", 7301, 0))
         Dim textLead As String = CStr(Scalar("Etradein", "SELECT leadcontent FROM leademails WHERE transid = @p0 AND leadtype = @p1", 7301, 1))
         Assert.Contains("** Taldevel Information **", textLead)
         Assert.Contains(spanishComment, textLead)

@@ -30,10 +30,17 @@ Public Class SqlTests
         Assert.Equal(1L, sql.ExecuteSql("stp_ldas_UpdateLeadFlags", {Param("@transid", SqlDbType.Int, 7001), Param("@flag", SqlDbType.Int, 1)}))
         Assert.Equal(0, sql.ExecuteSqlWithReturn("stp_ldas_UpdateLeadSavedFlag", {Param("@transid", SqlDbType.Int, 7001)}))
         Assert.Equal(True, Scalar("Etradein", "SELECT leadsaved FROM trades WHERE transid = @p0", 7001))
+        Assert.Equal(0, sql.ExecuteSqlWithReturn("stp_ldas_UpdateCheckEmailFlags 7001, 4"))
+        Assert.Equal(4, Scalar("Etradein", "SELECT checkemail FROM trades WHERE transid = @p0", 7001))
 
         Dim appointment As Sql.StoredProcedureParameters() = {Param("@transid", SqlDbType.Int, 7001), Param("@dealercode", SqlDbType.VarChar, "D100"),
             Param("@createddate", SqlDbType.DateTime, New DateTime(2026, 12, 1, 9, 30, 15)), Param("@ApptDate", SqlDbType.SmallDateTime, New DateTime(2026, 12, 3, 14, 45, 0))}
-        Assert.Equal(1L, sql.ExecuteSqlWithConnection("stp_CARE_addApptLead", New SqlConnection(ConfigurationManager.AppSettings("ccare")), appointment, CommandType.StoredProcedure))
+        ' The caller's connection serves one statement after another.
+        Using ccare As New SqlConnection(ConfigurationManager.AppSettings("ccare"))
+            Assert.Equal(1L, sql.ExecuteSqlWithConnection("stp_CARE_addApptLead", ccare, appointment, CommandType.StoredProcedure))
+            Assert.Equal(1L, sql.ExecuteSqlWithConnection("stp_CARE_addApptLead", ccare, appointment, CommandType.StoredProcedure))
+        End Using
+        Assert.Equal(2, Scalar("ccare", "SELECT COUNT(*) FROM apptleads WHERE transid = @p0 AND createddate = @p1", 7001, New DateTime(2026, 12, 1, 9, 30, 15)))
         Assert.Equal(New DateTime(2026, 12, 3, 14, 45, 0), Scalar("ccare", "SELECT apptdate FROM apptleads WHERE transid = @p0 AND createddate = @p1", 7001, New DateTime(2026, 12, 1, 9, 30, 15)))
         Assert.False(sql.IsError, sql.ErrorMessage)
     End Sub
