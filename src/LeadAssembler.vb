@@ -144,14 +144,11 @@ Public Class LeadAssembler
 		Dim oDsByDealer As New DataSet
 		Dim oRow As DataRow
 		Dim oRowFormat As DataRow
-		Dim oRowByDelaer As DataRow
-		Dim NPL As Boolean
+		Dim oRowByDealer As DataRow
 		Dim dtCreateddate As DateTime
 		Dim strDealer As String = ""
 		Dim strOrigDealer As String = ""
 		Dim strTransid As String = ""
-		Dim intResult As Integer
-		Dim strEmailaddrx As String
 		Dim nMaxtoCheckEmail As Integer = CInt(ConfigurationManager.AppSettings("MaxMinforEmailCheck"))
 		Dim NewRepositoryDealer As Boolean = False
 		Dim strCheckEmail As String = ""
@@ -242,9 +239,9 @@ Public Class LeadAssembler
 								' only when a recipient save succeeds.
 								arParams(0).spName = "@transid"
 								arParams(0).spType = SqlDbType.Int
-								For Each oRowByDelaer In oDsByDealer.Tables(0).Rows
+								For Each oRowByDealer In oDsByDealer.Tables(0).Rows
 									blnError = False
-									strSendTo = CType(oRowByDelaer("deliveryAddress"), String)
+									strSendTo = CType(oRowByDealer("deliveryAddress"), String)
 									' True here means the recipient row was saved. Only then is
 									' stp_ldas_UpdateLeadSavedFlag run for the lead, once per
 									' saved recipient.
@@ -311,12 +308,10 @@ Done:
 	Function fnc_LeadGenerator(ByVal strTransid As String, ByVal bolNPL As Boolean) As String
 		'returns XML string of an ADF lead
 		Dim oLeadManager As New LeadManager.LeadManager
-		Dim strXSLPath As String = ""
 		Try
 			fnc_LeadGenerator = ""
 			' Always builds format 1. On any error this returns an empty string after logging.
-			strXSLPath = oLeadManager.GetADFLead(CType(strTransid, Long), bolNPL, 1, 1)
-			fnc_LeadGenerator = strXSLPath
+			fnc_LeadGenerator = oLeadManager.GetADFLead(CType(strTransid, Long), bolNPL, 1, 1)
 		Catch exErr As Exception
 			EvLog.WriteEntry("fnc_LeadGenerator() Transid: " & strTransid & " " & exErr.Message, EventLogEntryType.Error)
 			fnc_LeadGenerator = ""
@@ -332,11 +327,11 @@ Done:
 		Dim str_Mileage As String = ""
 		Dim str_Year As String = ""
 		Dim str_New_Year As String = ""
-		Dim str_IsSpanishLead As Boolean = False
+		Dim bool_IsSpanishLead As Boolean = False
 		Dim str_DealerName As String = ""
 		Dim str_EquipReport As String = ""
 		Dim str_Expires As String = ""
-		Dim str_DealerPhoneNumber As String = ""
+		Dim str_DriveType As String = ""
 		Dim str_Openings As String = ""
 		Dim str_Closings As String = ""
 		Dim str_RecreationDay As String = ""
@@ -349,16 +344,14 @@ Done:
 		Dim str_MaintHistory As String = ""
 		Dim str_WarrCoverage As String = ""
 		Dim str_Availability = ""
-		Dim str_ConditionRep() As String
 		Dim str_City As String = ""
 		Dim str_State As String = ""
 		Dim str_New_Style As String = ""
 		Dim strNewVehicleInfo As String = ""
 		Dim HowManyDays As Integer = 30
-		Dim str_Trans1 As String = ""
+		Dim str_EquipType As String = ""
 		Dim str_ArrearsReport As String = ""
 		Dim str_Leadcomments As String = ""
-		Dim DefaultSpanish As String = ""
 		Dim str_TransType As String = ""
 		Dim str_TradeType As String = ""
 		Dim Hyperion As String = ""
@@ -370,13 +363,12 @@ Done:
 			Dim str_DealCreated As String = ""
 			Dim str_ExpDate As String = ""
 			Dim str_MfgOptions As String = ""
-			Dim str_State1 As String
 			Dim str_OptionList As String = ""
 			Dim str_OptionList1 As String = ""
 			Dim str_VehicleOptions As String = ""
 			Dim str_ZipCode As String = ""
 			Dim str_Region As String = ""
-			Dim str_DealerAddress As String = ""
+			Dim str_EngineType As String = ""
 			Dim str_EngineBlock As String = ""
 			Dim str_Price As String = ""
 			Dim str_PriceRangeOn As String = ""
@@ -401,7 +393,7 @@ Done:
 			Dim strLead As String = ""
 			Dim str_VendorSource As String = ""
 
-			Dim str_CustName As String = ""
+			Dim str_TransactionID As String = ""
 
 			Dim bool_TranCut As Boolean = False
 			Dim str_Miles As String = ""
@@ -414,42 +406,42 @@ Done:
 			' If several trade rows come back, the last one wins. With none, every field stays
 			' empty.
 			For Each obj_Row In oDs.Tables(0).Rows
-				str_IsSpanishLead = CType(obj_Row("spanish"), Boolean)
-				str_CustName = str_Transid
+				bool_IsSpanishLead = CType(obj_Row("spanish"), Boolean)
+				str_TransactionID = str_Transid
 
-				str_KickOutCode = CType(Trim(obj_Row("kickout2").ToString), String)
+				str_KickOutCode = Trim(obj_Row("kickout2").ToString)
 
-				str_CustName = CType(Trim(obj_Row("transid").ToString), String)
-				str_Firstname = CType(Trim(obj_Row("name").ToString), String)
-				str_Lastname = CType(Trim(obj_Row("lastname").ToString), String)
-				str_WorkPhone = Utility.FormatPhone(CType(Trim(obj_Row("phone").ToString), String))
-				str_HomePhone = Utility.FormatPhone(CType(Trim(obj_Row("phone1").ToString), String))
-				str_Email = CType(Trim(obj_Row("email").ToString), String)
+				str_TransactionID = Trim(obj_Row("transid").ToString)
+				str_Firstname = Trim(obj_Row("name").ToString)
+				str_Lastname = Trim(obj_Row("lastname").ToString)
+				str_WorkPhone = Utility.FormatPhone(Trim(obj_Row("phone").ToString))
+				str_HomePhone = Utility.FormatPhone(Trim(obj_Row("phone1").ToString))
+				str_Email = Trim(obj_Row("email").ToString)
 
-				str_New_Year = CType(Trim(obj_Row("newyear").ToString), String)
-				str_NewMake = CType(Trim(obj_Row("newmake").ToString), String)
-				str_NewModel = CType(Trim(obj_Row("newmodel").ToString), String)
-				str_New_Style = CType(Trim(obj_Row("newstyle").ToString), String)
-				str_NewColor = CType(Trim(obj_Row("newcolor").ToString), String)
-				str_VendorSource = CType(Trim(obj_Row("vendorsource").ToString), String)
+				str_New_Year = Trim(obj_Row("newyear").ToString)
+				str_NewMake = Trim(obj_Row("newmake").ToString)
+				str_NewModel = Trim(obj_Row("newmodel").ToString)
+				str_New_Style = Trim(obj_Row("newstyle").ToString)
+				str_NewColor = Trim(obj_Row("newcolor").ToString)
+				str_VendorSource = Trim(obj_Row("vendorsource").ToString)
 
 				str_TradeType = obj_Row("cartype").ToString.Trim
 
-				str_Vin = CType(Trim(obj_Row("vin").ToString), String)
+				str_Vin = Trim(obj_Row("vin").ToString)
 
 				'Trade Info ================================================
-				str_Year = CType(Trim(obj_Row("year").ToString), String)
-				str_Make = CType(Trim(obj_Row("make").ToString), String)
+				str_Year = Trim(obj_Row("year").ToString)
+				str_Make = Trim(obj_Row("make").ToString)
 
-				str_Model = CType(Trim(obj_Row("model").ToString), String)
-				str_Style = CType(Trim(obj_Row("style").ToString), String)
-				str_Color = CType(Trim(obj_Row("color").ToString), String)
-				str_Mileage = CType(Trim(obj_Row("miles").ToString), String)
+				str_Model = Trim(obj_Row("model").ToString)
+				str_Style = Trim(obj_Row("style").ToString)
+				str_Color = Trim(obj_Row("color").ToString)
+				str_Mileage = Trim(obj_Row("miles").ToString)
 
-				str_ZipCode = CType(Trim(obj_Row("zip").ToString), String)
+				str_ZipCode = Trim(obj_Row("zip").ToString)
 
 				'======================================
-				str_EngineBlock = CType(Trim(obj_Row("engine").ToString), String)
+				str_EngineBlock = Trim(obj_Row("engine").ToString)
 				str_Series = obj_Row("series").ToString.Trim
 
 
@@ -458,9 +450,8 @@ Done:
 
 				str_Leadcomments = obj_Row("leadcomments").ToString.Trim
 				' Spanish leads replace the stored lead comments with the PreferSpanish setting.
-				If str_IsSpanishLead Then
-					DefaultSpanish = ConfigurationManager.AppSettings("PreferSpanish")
-					str_Leadcomments = DefaultSpanish
+				If bool_IsSpanishLead Then
+					str_Leadcomments = ConfigurationManager.AppSettings("PreferSpanish")
 				End If
 				' Rounds to whole dollars with thousands separators, so 12345.6 gives "$12,346".
 				str_Price = Format(CType(Trim(obj_Row("price").ToString), Double), "$###,##0")
@@ -474,8 +465,8 @@ Done:
 					str_PriceRange = ""
 				End If
 
-				str_EquipReport = Utility.ProcessEquip(str_CustName, str_LastError, str_IsSpanishLead, "", "", "")
-				str_Condition = Utility.ProcessCondRep(str_CustName, str_LastError, False)
+				str_EquipReport = Utility.ProcessEquip(str_TransactionID, str_LastError, bool_IsSpanishLead, "", "", "")
+				str_Condition = Utility.ProcessCondRep(str_TransactionID, str_LastError, False)
 
 				' Any error text from the equipment or condition processing aborts the lead. The
 				' function then returns an empty string.
@@ -483,41 +474,41 @@ Done:
 					Throw New System.Exception(str_LastError)
 				End If
 
-				str_CertificationID = CType(Trim(obj_Row("certifno").ToString), String)
+				str_CertificationID = Trim(obj_Row("certifno").ToString)
 				' A createddate of 1/1/1900 is shown as "N/A". The same rule applies to expires
 				' below.
 				If CDate(obj_Row("createddate").ToString) = #1/1/1900# Then
 					str_DealCreated = "N/A"
 				Else
-					str_DealCreated = CType(Trim(Format(CType(obj_Row("createddate").ToString, DateTime), "MMMM dd, yyyy")), String)
+					str_DealCreated = Trim(Format(CType(obj_Row("createddate").ToString, DateTime), "MMMM dd, yyyy"))
 				End If
 
 				If CDate(obj_Row("expires").ToString) = #1/1/1900# Then
 					str_Expires = "N/A"
 				Else
-					str_Expires = CType(Trim(Format(CType(obj_Row("expires").ToString, DateTime), "MMMM dd, yyyy")), String)
+					str_Expires = Trim(Format(CType(obj_Row("expires").ToString, DateTime), "MMMM dd, yyyy"))
 				End If
 
 			Next
 
 			str_Region = "N/A"
-			str_DealerAddress = ""
-			str_DealerPhoneNumber = ""
+			str_EngineType = ""
+			str_DriveType = ""
 			str_State = ""
 			str_MfgOptions = ""
 			Dim str_TransmissionType As String = ""
 
 			oDs = obj_MySql.ReturnDataset("stp_msgr_GetTradeEquipment " & str_Transid, 120)
 			For Each obj_Row In oDs.Tables(0).Rows
-				str_Trans1 = CType(Trim(obj_Row("type").ToString), String)
-				If str_Trans1 = "ENG" Then
-					str_DealerAddress = CType(Trim(obj_Row("name").ToString), String)
-				ElseIf str_Trans1 = "TRAN" Then
-					str_TransmissionType = CType(Trim(obj_Row("name").ToString), String)
-				ElseIf str_Trans1 = "DRIV" Then
-					str_DealerPhoneNumber = CType(Trim(obj_Row("name").ToString), String)
-				ElseIf str_Trans1 = "EQUIP" Then
-					str_MfgOptions = str_MfgOptions & CType(Trim(obj_Row("name").ToString), String) & " - "
+				str_EquipType = Trim(obj_Row("type").ToString)
+				If str_EquipType = "ENG" Then
+					str_EngineType = Trim(obj_Row("name").ToString)
+				ElseIf str_EquipType = "TRAN" Then
+					str_TransmissionType = Trim(obj_Row("name").ToString)
+				ElseIf str_EquipType = "DRIV" Then
+					str_DriveType = Trim(obj_Row("name").ToString)
+				ElseIf str_EquipType = "EQUIP" Then
+					str_MfgOptions = str_MfgOptions & Trim(obj_Row("name").ToString) & " - "
 				End If
 			Next
 			' Strips the trailing separator. For example, "A - B - " becomes "A - B -", then "A -
@@ -562,7 +553,7 @@ Done:
 				strLead = strLead & "Customer Postal Address: " & str_City1 & ", " & str_State2 & ", " & str_ZipCode & vbCrLf & vbCrLf
 			End If
 
-			strLead = strLead & "Transaction ID: " & str_CustName & vbCrLf & vbCrLf
+			strLead = strLead & "Transaction ID: " & str_TransactionID & vbCrLf & vbCrLf
 			strLead = strLead & "** Customer Information ** " & vbCrLf
 			strLead = strLead & "First Name: " & str_Firstname & vbCrLf
 			strLead = strLead & "Last Name: " & str_Lastname & vbCrLf
@@ -585,12 +576,10 @@ Done:
 			strLead = strLead & "Condition Report: " & vbCrLf
 
 			'    Condition Report: List each area of the car. ========================================================================
-			Dim strBuf As String = ""
 			oDs = New DataSet
 			oDs = obj_MySql.ReturnDataset("stp_ldas_GetConditionReport " & str_Transid, 120)
 			For Each obj_Row In oDs.Tables(0).Rows
-				strBuf = "   " & Trim(obj_Row("Area").ToString) & ": " & Trim(obj_Row("Part").ToString) & " - " & Trim(obj_Row("Description").ToString) & vbCrLf
-				strLead = strLead & strBuf
+				strLead = strLead & "   " & Trim(obj_Row("Area").ToString) & ": " & Trim(obj_Row("Part").ToString) & " - " & Trim(obj_Row("Description").ToString) & vbCrLf
 			Next
 
 			strLead = strLead & "Expires: " & str_Expires & vbCrLf & vbCrLf
@@ -699,11 +688,9 @@ Done:
 		Dim obj_MySql As New Sql
 		Dim oDse As New DataSet
 		Dim arParams(4) As Sql.StoredProcedureParameters
-		Dim _EmailId As Integer
 		Dim intReturnCode As Integer
 
 		Try
-			_EmailId = 0
 			arParams(0).spName = "@Transid"
 			arParams(0).spType = SqlDbType.Int
 			arParams(0).spValue = CInt(str_Transid)
@@ -727,10 +714,9 @@ Done:
 				intReturnCode = oDse.Tables(0).Rows(0)(0)
 			End If
 			If intReturnCode = 0 Then
-				Err.Raise(CInt("99"), "fnc_SaveLeadContent()", "Could not save lead content in tblLeadsEmails table - Transid: " & str_Transid, Nothing, Nothing)
+				Err.Raise(99, "fnc_SaveLeadContent()", "Could not save lead content in tblLeadsEmails table - Transid: " & str_Transid, Nothing, Nothing)
 			End If
-			_EmailId = intReturnCode
-			fnc_SaveLeadContent = _EmailId
+			fnc_SaveLeadContent = intReturnCode
 		Catch ex As Exception
 			EvLog.WriteEntry("fnc_SaveLeadContent() " & str_Transid & " " & ex.Message, EventLogEntryType.Error)
 		Finally
@@ -768,7 +754,6 @@ Done:
 	Public Function AddLeadCommentForSpanishLead(ByVal LeadContent As String, ByVal TransID As String, ByVal FormatID As Integer) As String
 		Dim str_newLeadContent As String = ""
 		Dim bool_isSpanishLead As Boolean = False
-		Dim leadContent_trim As String
 		Dim leadcomment_identifier As String = ""
 		Dim leadcomment_endidentifier As String = ""
 		Dim leadcomment As String = ""
