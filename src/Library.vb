@@ -1210,7 +1210,7 @@ Public Class Library
     ''' </summary>
     ''' <param name="pEventLog">String containing the Windows event log to create this entry.</param>
     ''' <param name="pMessage">String containing the text to write into the log.</param>
-    ''' <param name="pType">System.Diagnostic.EventLogEntryType enumeration value</param>
+    ''' <param name="pType">System.Diagnostics.EventLogEntryType enumeration value</param>
     ''' <returns></returns>
     ''' <remarks>Returns True if success, False if error</remarks>
     Public Function WriteEventLog(ByVal pEventLog As String, ByVal pMessage As String, ByVal pType As EventLogEntryType) As Boolean
@@ -1306,7 +1306,7 @@ Public Class Library
     ''' <param name="pNodeName">String containing node name to tag.</param>
     ''' <param name="pAttribute">Name of the attribute to add.</param>
     ''' <param name="pAttributeValue">String containing the attribute value.</param>
-    ''' <param name="pXMLDocument">CXmlDocument containing the node to tag.</param>
+    ''' <param name="pXMLDocument">XmlDocument containing the node to tag.</param>
     ''' <returns></returns>
     ''' <remarks>Returns True if success, False if error</remarks>
     Public Function AddAttribute(ByVal pNodeName As String, ByVal pAttribute As String, ByVal pAttributeValue As String, ByRef pXMLDocument As XmlDocument) As Boolean
@@ -1348,7 +1348,7 @@ Public Class Library
     ''' </summary>
     ''' <param name="pNode">String containing node name to add.</param>
     ''' <param name="pNodeValue">String containing the node value.</param>
-    ''' <param name="pXMLDocument">CXmlDocument containing the document.</param>
+    ''' <param name="pXMLDocument">XmlDocument containing the document.</param>
     ''' <param name="pParentNode">String containing the parent node name.</param>
     ''' <param name="pAttribute">String containing the attribute to add.</param>
     ''' <param name="pAttributeValue">String containing the attribute value to add.</param>
@@ -1636,7 +1636,7 @@ Public Class Library
     ''' <param name="pInsertAfterNode">String containing the node name to insert the new node next to.</param>
     ''' <param name="pNewNodeName">String containing the node name of the node to insert.</param>
     ''' <param name="pNewNodeValue">String containing the Node Value of the node to insert.</param>
-    ''' <param name="pXMLDocument">CXmlDocument containing a link to the source XML document.</param>
+    ''' <param name="pXMLDocument">XmlDocument containing a link to the source XML document.</param>
     ''' <returns></returns>
     ''' <remarks>Returns True if success, False if error</remarks>
     Public Function InsertAfter(ByVal pParent As String, ByVal pInsertAfterNode As String, ByVal pNewNodeName As String, ByVal pNewNodeValue As String, ByRef pXMLDocument As XmlDocument) As Boolean
@@ -1680,7 +1680,7 @@ Public Class Library
     ''' <param name="pInsertAfterNode">String containing the node name to insert the new node next to.</param>
     ''' <param name="pNewNodeName">String containing the node name of the node to insert.</param>
     ''' <param name="pNewNodeValue">String containing the Node Value of the node to insert.</param>
-    ''' <param name="pXMLDocument">CXmlDocument containing a link to the source XML document.</param>
+    ''' <param name="pXMLDocument">XmlDocument containing a link to the source XML document.</param>
     ''' <returns></returns>
     ''' <remarks>Returns True if success, False if error</remarks>
     Public Function InsertBefore(ByVal pParent As String, ByVal pInsertAfterNode As String, ByVal pNewNodeName As String, ByVal pNewNodeValue As String, ByRef pXMLDocument As XmlDocument) As Boolean
@@ -1724,7 +1724,7 @@ Public Class Library
     ''' <param name="pInsertBeforeNode">String containing the node name to insert the new node next to.</param>
     ''' <param name="pNewNodeName">String containing the node name of the node to insert.</param>
     ''' <param name="pNewNodeValue">String containing the Node Value of the node to insert.</param>
-    ''' <param name="pXMLDocument">CXmlDocument containing a link to the source XML document.</param>
+    ''' <param name="pXMLDocument">XmlDocument containing a link to the source XML document.</param>
     ''' <param name="pAttributeName">Attribute name.</param>
     ''' <param name="pAttributeValue">Attribute value.</param>
     ''' <param name="pAttributeName2">Attribute name.</param>
@@ -1845,7 +1845,7 @@ Public Class Library
     ''' <summary>
     ''' Removes a node and the associated children from a XmlDocument object.
     ''' </summary>
-    ''' <param name="pXMLDocument">CXmlDocument containing the document to remove the node.</param>
+    ''' <param name="pXMLDocument">XmlDocument containing the document to remove the node.</param>
     ''' <param name="pNode">String containing the name of the node to remove.</param>
     ''' <returns></returns>
     ''' <remarks>Returns True if success, False if error</remarks>
@@ -1875,7 +1875,7 @@ Public Class Library
     ''' Removes a child node and its children from a XmlDocument object.
     ''' </summary>
     ''' <param name="pNodeName">String containing the name of the node to remove.</param>
-    ''' <param name="pXMLDocument">CXmlDocument containing the document to remove the node.</param>
+    ''' <param name="pXMLDocument">XmlDocument containing the document to remove the node.</param>
     ''' <param name="pParentName">String containing the name of the parent node.</param>
     ''' <param name="pPlace">Integer containing the place to remove in the node list.</param>
     ''' <returns></returns>
