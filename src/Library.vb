@@ -729,7 +729,6 @@ Public Class Library
         ipHostInfo = Dns.Resolve(pSQLServer)
         oIpAddress = ipHostInfo.AddressList(0)
         oTcpClient.Connect(oIpAddress, 1433)
-        oTcpClient.Close()
         Return True
       Catch oException As Exception
         SetError(oException.Message)
